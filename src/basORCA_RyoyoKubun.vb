@@ -26,7 +26,8 @@ Module basORCA_RyoyoKubun
     ''' Splits a comma-separated list of 31 daily codes into distinct classes and returns how many
     ''' it found. Example: "3,3,5" followed by empty days gives slot 1 = 3 with 2 days and slot 2 =
     ''' 5 with 1 day, and returns 2. Returns 0 if there are fewer than 31 fields, a field is not
-    ''' numeric, or more than 10 classes appear. Entries written before the failure stay in place.
+    ''' numeric, or more than 10 classes appear. Each call starts from cleared slots, counts and days, and entries
+    ''' written before a failure stay in place until the next call.
     ''' </summary>
     Public Function Bunseki_Iryokubun(ByVal strWData As String) As Integer
         Dim i As Integer = 0
@@ -45,6 +46,10 @@ Module basORCA_RyoyoKubun
             strOldNo = ""
             intDDPcnt = 0
 
+            ' Each call describes one patient's month, so the slots, counts and days start cleared.
+            Array.Clear(intIryoKubun, 0, intIryoKubun.Length)
+            Array.Clear(intIryoKubunLT, 0, intIryoKubunLT.Length)
+            Array.Clear(intIryoData, 0, intIryoData.Length)
             strRegSu = strWData.Split(","c)
             intRcnt = 0
             ' Fields 0 to 30 are days 1 to 31. Any fields after the 31st are ignored.
@@ -83,8 +88,7 @@ Module basORCA_RyoyoKubun
                     ' The day index is shifted by one so the grid runs from 1 like the days of the
                     ' month.
                     intIryoData(intDNumber, intVI + 1) = intVA
-                    ' Counts are only ever added to. Nothing here clears intIryoKubunLT or
-                    ' intIryoData between calls.
+                    ' Counts the day for its class; the counts start cleared at each call.
                     intIryoKubunLT(intDNumber) = intIryoKubunLT(intDNumber) + 1
                 End If
             Next

@@ -9,7 +9,7 @@ Public Class StartTests
         Using dialogs As New Dialogs("試用")
             Dim frm = Start_Main()
 
-            Assert.StartsWith("ライセンスの確認|製品：ZP" & vbCrLf & "試用期間：21日（残り21日）", dialogs.Texts.Single())
+            Assert.IsType(Of frmKariPass7)(dialogs.Shown.Single())
             Assert.Equal(0, intUserComplet)
             Assert.Equal("ORCA療養区分集計 - 試用中", frm.Text)
             Assert.NotNull(frm.Icon)

@@ -186,7 +186,7 @@ Module basORCA_API7_Get_ADL
 
             intKey = Set_ADLData(strRet)
         Catch ex As Exception
-
+            intKey = Write_LogData("API送信エラー（ADL情報取得）:", ex.Message)
         End Try
 
         Return strRet

@@ -60,18 +60,20 @@ Module basORCA_RyoyoKubun
                     ' the lookup.
                     If strOldNo <> strRegSu(intVI) Then
                         ' The string is compared as a number, so a non-numeric field throws here.
-                        ' Zero and negative codes are stored as 0 and do not update strOldNo.
+                        ' Zero and negative codes are stored as 0 and clear strOldNo, so the next
+                        ' positive code is looked up again.
                         If strRegSu(intVI) > 0 Then
                             intVA = Integer.Parse(strRegSu(intVI))
                             strOldNo = strRegSu(intVI)
                         Else
                             intVA = 0
+                            strOldNo = ""
                         End If
                         intSetFlag = 0
-                        ' Searches slots 1 to 10. An unmatched code takes the next free slot, and
-                        ' an eleventh distinct class raises an index error that the catch turns
-                        ' into 0.
-                        For intVI2 = 1 To 10 Step 1
+                        ' Searches the slots filled so far. An unmatched code takes the next free
+                        ' slot, and an eleventh distinct class raises an index error that the catch
+                        ' turns into 0.
+                        For intVI2 = 1 To intCount Step 1
                             If intVA = intIryoKubun(intVI2) Then
                                 intDNumber = intVI2
                                 intSetFlag = 1

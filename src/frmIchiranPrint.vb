@@ -9,7 +9,7 @@ Public Class frmIchiranPrint
 
         Me.Icon = frmMain.Icon
 
-        ' Any failure while building or showing the report is swallowed, which leaves the viewer
+        ' Any failure while building or showing the report is shown, and leaves the viewer
         ' cleared and the form open with no document.
         Try
             ViewerControl1.Clear()
@@ -23,7 +23,7 @@ Public Class frmIchiranPrint
             Exit Sub
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "エラー発生", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
 End Class

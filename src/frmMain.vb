@@ -136,6 +136,8 @@ Public Class frmMain
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
         Catch ex As Exception
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+            MessageBox.Show(ex.Message, "エラー発生", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
 
@@ -175,7 +177,7 @@ Public Class frmMain
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "エラー発生", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
 

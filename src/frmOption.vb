@@ -9,15 +9,15 @@ Public Class frmOption
 
     ''' <summary>
     ''' Copies the printer name and the thirty category points into the shared module fields, then
-    ''' persists them with Put_Sys. Any exception is swallowed, and the dialog closes whether or not
-    ''' the save ran, with no message to the user.
+    ''' persists them with Put_Sys. If a box does not parse, the saved values are read back, the
+    ''' error is shown and the dialog stays open.
     ''' </summary>
     Private Sub cmdSave_Click(sender As Object, e As EventArgs) Handles cmdSave.Click
         Dim lngRes As Integer = 0
         '
         Try
-            ' This is assigned before any number is parsed, so a later parse failure leaves the
-            ' new printer name in memory even though Put_Sys is never called.
+            ' This is assigned before any number is parsed; a later parse failure reads the saved
+            ' name back in the Catch.
             basORCA_RyoyoKubun.strDefaultPrinterName = Me.cmbPrinter.Text
             '
             If Me.txtTen1.Text.Length = 0 Then
@@ -27,8 +27,8 @@ Public Class frmOption
             Else
                 ' Integer.Parse accepts surrounding spaces and a sign, so " 7 " gives 7 and "-5"
                 ' gives -5. "1,200", "12.5", a box of only spaces, or a number beyond the Int32
-                ' range throws. The Catch below then ends the save partway, and categories before
-                ' this one keep their new values in memory.
+                ' range throws. The Catch below then ends the save partway and reads the saved
+                ' values back, so categories before this one lose their new values.
                 basORCA_RyoyoKubun.intRyoyoTensu(1) = Integer.Parse(Me.txtTen1.Text)
             End If
             If Me.txtTen2.Text.Length = 0 Then
@@ -184,6 +184,9 @@ Public Class frmOption
             ' shared system settings.
             lngRes = basORCA_RyoyoKubun.Put_Sys()
         Catch ex As Exception
+            lngRes = basORCA_RyoyoKubun.Get_Sys()
+            MessageBox.Show(ex.Message, "エラー発生", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
         End Try
         '
         Me.Close()

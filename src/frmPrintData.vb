@@ -53,7 +53,7 @@ Public Class frmPrintData
 
                 pCell3 = "G" & CStr(j + 6)
                 ' An Integer product beyond its range throws, which ends the load before the
-                ' viewer gets a document.
+                ' viewer gets a document and shows the error.
                 lngTotalTensu = intIryokubunGT(j) * intRyoyoTensu(j)
                 orcl.Cell(pCell3).Str = lngTotalTensu.ToString("#,##0")
                 intTensu += lngTotalTensu
@@ -96,6 +96,7 @@ Public Class frmPrintData
             ViewerControl1.Document = CellReport1.GetDocument("療養区分別件数")
 
         Catch ex As System.Exception
+            MessageBox.Show(ex.Message, "エラー発生", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
 

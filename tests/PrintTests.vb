@@ -59,6 +59,13 @@ Public Class PrintTests
             Assert.Equal({".00%", "13.16%", "65.79%"}, {page("H7"), page("H9"), page("H13")})
             Assert.Equal({"76", "76", "100.00%", "100.00%"}, {page("J4"), page("I7"), page("J5"), page("J7")})
             Assert.Equal("2026/11", page("A3"))
+
+            ' Points whose total passes the Integer range show the error.
+            intRyoyoTensu(3) = Integer.MaxValue
+            Using frmPrint As New frmPrintData
+                frmPrint.Show()
+            End Using
+            Assert.StartsWith("エラー発生|", dialogs.Texts.Last())
         End Using
     End Sub
 

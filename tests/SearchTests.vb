@@ -70,6 +70,12 @@ Public Class SearchTests
         Assert.Equal(0, intIryoData(1, 1))
         Assert.Equal(0, intIryoData(2, 4))
 
+        ' A zero day takes a class of its own, and the code before it is looked up again after it.
+        Assert.Equal(3, Bunseki_Iryokubun(Days(1, 1, 3, 2, 2, 0, 3, 3, 3, 4, 4, 5)))
+        Assert.Equal({3, 0, 5}, intIryoKubun.Skip(1).Take(3))
+        Assert.Equal({2, 1, 1}, intIryoKubunLT.Skip(1).Take(3))
+        Assert.Equal(3, intIryoData(1, 3))
+
         ' An eleventh class, a non-numeric day or fewer than 31 days give 0.
         Assert.Equal(0, Bunseki_Iryokubun(String.Join(",", Enumerable.Range(1, 11)) & ",,,,,,,,,,,,,,,,,,,,"))
         Assert.Equal(0, Bunseki_Iryokubun(Days(1, 1, 3, 2, 2, "x")))
@@ -90,6 +96,13 @@ Public Class SearchTests
         Assert.Equal(Days(1, 10, 12, 11, 30, 16), strADL_Total_Score_Daily)
         Assert.Equal("1", strPatient_Evaluation_Difference)
         Assert.False(ORCA_API_Get_ADL_Select("localhost", "00006", "2026-11").StartsWith("00"))
+
+        ' A cloud host whose certificate file is missing is logged.
+        Dim strLog As String = Get_AppPath2() & "\" & Get_AppExeName2() & ".log"
+        File.Delete(strLog)
+        strP12FileName = Path.Combine(Path.GetTempPath(), "no_such_file.p12")
+        Assert.Equal("", ORCA_API_Get_ADL_Select("weborca.cloud.orcamo.jp", "00002", "2026-11"))
+        Assert.Contains("API送信エラー（ADL情報取得）:", File.ReadAllText(strLog))
 
         ORCA_API_Get_Nyuin_Patient_Select3("localhost", strNyuuin_Get_Base3.Replace("GARROLIO_DATE", "2026-12-01").Replace("GARROLIO_BYOTO", "03"))
         Assert.Equal(2, intNyuin_PTCount)

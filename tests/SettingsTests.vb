@@ -26,11 +26,15 @@ Public Class SettingsTests
     <Fact>
     Public Sub Options_ANonNumberInTheDialogSavesNothingAndInTheFileThrows()
         Get_Sys()
-        Using frm As New frmOption
+        Using dialogs As New Dialogs(), frm As New frmOption
             frm.Show()
+            frm.txtTen1.Text = "2000"
             frm.txtTen5.Text = "12.5"
             frm.cmdSave.PerformClick()
+            Assert.StartsWith("エラー発生|", dialogs.Texts.Single())
+            Assert.True(frm.Visible)
         End Using
+        Assert.Equal(1949, intRyoyoTensu(1))
         Assert.False(File.Exists(IniFile))
 
         WritePrivateProfileString("Option", "Tensu05", "abc", IniFile)

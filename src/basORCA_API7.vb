@@ -19,7 +19,7 @@ Module basORCA_API7
     Public strORCAOut As String = "0"
     Public WithEvents sslCreator As SslStreamCreator7 = New SslStreamCreator7()
 
-    Function Check_Clound() As Integer
+    Function Check_Cloud() As Integer
         Dim wCloud As Integer = 0
         Try
             If strORCA_HOST = "ap-proxy.orca-ng.org" Or
@@ -39,7 +39,7 @@ Module basORCA_API7
     End Function
 
     Function Get_Sys_ORCAAPI() As Integer
-        Dim strKey As Integer
+        Dim intRtn As Integer
         Dim strIniFile As String
         Dim strPath As String
         Dim lngStrPtr As Integer
@@ -53,27 +53,27 @@ Module basORCA_API7
 
         strIniFile = strPath & Get_AppExeName2() & ".ini"
 
-        strKey = GetPrivateProfileString("Option", "API_HOST", "localhost", sData2, sData2.Capacity, strIniFile)
+        intRtn = GetPrivateProfileString("Option", "API_HOST", "localhost", sData2, sData2.Capacity, strIniFile)
         strORCA_HOST = sData2.ToString
 
-        strKey = GetPrivateProfileString("Option", "API_PORT", "8000", sData2, sData2.Capacity, strIniFile)
+        intRtn = GetPrivateProfileString("Option", "API_PORT", "8000", sData2, sData2.Capacity, strIniFile)
         strORCA_PORT = sData2.ToString
 
-        strKey = GetPrivateProfileString("Option", "API_USER", "", sData2, sData2.Capacity, strIniFile)
+        intRtn = GetPrivateProfileString("Option", "API_USER", "", sData2, sData2.Capacity, strIniFile)
         strORCA_USER = sData2.ToString
 
 
-        strKey = GetPrivateProfileString("Option", "API_PASSWD", "", sData2, sData2.Capacity, strIniFile)
+        intRtn = GetPrivateProfileString("Option", "API_PASSWD", "", sData2, sData2.Capacity, strIniFile)
         strORCA_PASSWD = sData2.ToString
 
-        strKey = GetPrivateProfileString("Option", "Interval", "10", sData2, sData2.Capacity, strIniFile)
+        intRtn = GetPrivateProfileString("Option", "Interval", "10", sData2, sData2.Capacity, strIniFile)
         intORCA_API_Interval = Integer.Parse(sData2.ToString)
 
         Get_Sys_ORCAAPI = 0
 
     End Function
     Function Get_Sys_ORCAAPI_Cloud() As Integer
-        Dim strKey As Integer
+        Dim intRtn As Integer
         Dim strIniFile As String
         Dim strPath As String
         Dim lngStrPtr As Integer
@@ -87,16 +87,16 @@ Module basORCA_API7
 
         strIniFile = strPath & Get_AppExeName2() & ".ini"
 
-        strKey = GetPrivateProfileString("Option", "API_Cloud_P12FileName", "", sData2, sData2.Capacity, strIniFile)
+        intRtn = GetPrivateProfileString("Option", "API_Cloud_P12FileName", "", sData2, sData2.Capacity, strIniFile)
         strP12FileName = sData2.ToString
 
-        strKey = GetPrivateProfileString("Option", "API_Cloud_P12Password", "", sData2, sData2.Capacity, strIniFile)
+        intRtn = GetPrivateProfileString("Option", "API_Cloud_P12Password", "", sData2, sData2.Capacity, strIniFile)
         strP12Password = sData2.ToString
 
-        strKey = GetPrivateProfileString("Option", "WebORCA", "0", sData2, sData2.Capacity, strIniFile)
+        intRtn = GetPrivateProfileString("Option", "WebORCA", "0", sData2, sData2.Capacity, strIniFile)
         intWebORCA = Integer.Parse(sData2.ToString)
 
-        strKey = GetPrivateProfileString("Option", "ORCA_Out", "0", sData2, sData2.Capacity, strIniFile)
+        intRtn = GetPrivateProfileString("Option", "ORCA_Out", "0", sData2, sData2.Capacity, strIniFile)
         strORCAOut = Integer.Parse(sData2.ToString)
 
         Get_Sys_ORCAAPI_Cloud = 0
@@ -105,7 +105,7 @@ Module basORCA_API7
 
     Function Put_Sys_ORCAAPI() As Integer
 
-        Dim strKey As Integer
+        Dim intRtn As Integer
         Dim strIniFile As String
         Dim strPath As String
 
@@ -118,19 +118,19 @@ Module basORCA_API7
 
         strIniFile = strPath & Get_AppExeName2() & ".ini"
 
-        strKey = WritePrivateProfileString("Option", "API_HOST", strORCA_HOST, strIniFile)
-        strKey = WritePrivateProfileString("Option", "API_PORT", strORCA_PORT, strIniFile)
-        strKey = WritePrivateProfileString("Option", "API_USER", strORCA_USER, strIniFile)
-        strKey = WritePrivateProfileString("Option", "API_PASSWD", strORCA_PASSWD, strIniFile)
+        intRtn = WritePrivateProfileString("Option", "API_HOST", strORCA_HOST, strIniFile)
+        intRtn = WritePrivateProfileString("Option", "API_PORT", strORCA_PORT, strIniFile)
+        intRtn = WritePrivateProfileString("Option", "API_USER", strORCA_USER, strIniFile)
+        intRtn = WritePrivateProfileString("Option", "API_PASSWD", strORCA_PASSWD, strIniFile)
 
-        strKey = WritePrivateProfileString("Option", "Interval", (intORCA_API_Interval).ToString.Trim, strIniFile)
+        intRtn = WritePrivateProfileString("Option", "Interval", (intORCA_API_Interval).ToString.Trim, strIniFile)
         Put_Sys_ORCAAPI = 0
 
     End Function
 
     Function Put_Sys_ORCAAPI_Cloud() As Integer
 
-        Dim strKey As Integer
+        Dim intRtn As Integer
         Dim strIniFile As String
         Dim strPath As String
 
@@ -143,11 +143,11 @@ Module basORCA_API7
 
         strIniFile = strPath & Get_AppExeName2() & ".ini"
 
-        strKey = WritePrivateProfileString("Option", "API_Cloud_P12FileName", strP12FileName, strIniFile)
-        strKey = WritePrivateProfileString("Option", "API_Cloud_P12Password", strP12Password, strIniFile)
-        strKey = WritePrivateProfileString("Option", "WebORCA", intWebORCA.ToString, strIniFile)
+        intRtn = WritePrivateProfileString("Option", "API_Cloud_P12FileName", strP12FileName, strIniFile)
+        intRtn = WritePrivateProfileString("Option", "API_Cloud_P12Password", strP12Password, strIniFile)
+        intRtn = WritePrivateProfileString("Option", "WebORCA", intWebORCA.ToString, strIniFile)
 
-        strKey = WritePrivateProfileString("Option", "ORCA_Out", strORCAOut, strIniFile)
+        intRtn = WritePrivateProfileString("Option", "ORCA_Out", strORCAOut, strIniFile)
         Put_Sys_ORCAAPI_Cloud = 0
 
     End Function

@@ -203,7 +203,6 @@ Module basORCA_RyoyoKubun
         Dim intRtn As Integer
         Dim strIniFileName As String
         Dim strAppPath As String
-        Dim strSection As String = ""
         Dim strKey As String = ""
         Dim intVI As Integer = 0
 
@@ -215,8 +214,8 @@ Module basORCA_RyoyoKubun
 
         For intVI = 1 To 30 Step 1
             ' The two-digit number gives Tensu01 to Tensu30, matching the keys Get_Sys reads.
-            strSection = "Tensu" & intVI.ToString("00")
-            intRtn = WritePrivateProfileString("Option", strSection, intRyoyoTensu(intVI).ToString, strIniFileName)
+            strKey = "Tensu" & intVI.ToString("00")
+            intRtn = WritePrivateProfileString("Option", strKey, intRyoyoTensu(intVI).ToString, strIniFileName)
         Next
 
         Return 0

@@ -42,7 +42,6 @@ Module basORCA_API7
         Dim intRtn As Integer
         Dim strIniFile As String
         Dim strPath As String
-        Dim lngStrPtr As Integer
         Dim sData2 As New System.Text.StringBuilder()
 
         sData2.Capacity = 256
@@ -76,7 +75,6 @@ Module basORCA_API7
         Dim intRtn As Integer
         Dim strIniFile As String
         Dim strPath As String
-        Dim lngStrPtr As Integer
         Dim sData2 As New System.Text.StringBuilder()
 
         sData2.Capacity = 256
@@ -109,8 +107,6 @@ Module basORCA_API7
         Dim strIniFile As String
         Dim strPath As String
 
-        Dim lngStrPtr As Integer
-        Dim sData2
         strPath = Get_AppPath2()
         If strPath.EndsWith("\") = False Then
             strPath = strPath + "\"
@@ -134,8 +130,6 @@ Module basORCA_API7
         Dim strIniFile As String
         Dim strPath As String
 
-        Dim lngStrPtr As Integer
-        Dim sData2
         strPath = Get_AppPath2()
         If strPath.EndsWith("\") = False Then
             strPath = strPath + "\"

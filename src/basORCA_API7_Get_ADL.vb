@@ -28,10 +28,6 @@ Module basORCA_API7_Get_ADL
         Dim strText As String = ""
         Dim strStatus As String = ""
         Dim intKey As Integer = 0
-        Dim intChar As Integer = 0
-        Dim intCtr As Integer = 0
-        Dim strKey As String = ""
-        Dim strKey2 As String = ""
         Dim HttpWRes As HttpWebResponse = Nothing
         Dim strURL As String = ""
         Cursor.Current = Cursors.WaitCursor
@@ -94,12 +90,7 @@ Module basORCA_API7_Get_ADL
         Dim strRet As String = ""
         Dim strText As String = ""
         Dim strStatus As String = ""
-        Dim strCode As String = ""
         Dim intKey As Integer = 0
-        Dim intChar As Integer = 0
-        Dim intCtr As Integer = 0
-        Dim strKey As String = ""
-        Dim strKey2 As String = ""
         Cursor.Current = Cursors.WaitCursor
         ServicePointManager.SecurityProtocol = (SecurityProtocolType.Tls11 Or SecurityProtocolType.Tls12)
 
@@ -136,7 +127,6 @@ Module basORCA_API7_Get_ADL
         Catch ex As WebException
             If ex.Status = WebExceptionStatus.ProtocolError Then
                 Dim response As HttpWebResponse = DirectCast(ex.Response, HttpWebResponse)
-                Dim statusCode As Integer = response.StatusCode
                 response.Close()
             Else
                 Console.WriteLine(ex.Message)
@@ -198,10 +188,8 @@ Module basORCA_API7_Get_ADL
         Dim lngStrPtr As Integer = 0
         Dim lngNextPtr As Integer = 0
         Dim lngEndPtr As Integer = 0
-        Dim strWork As String = ""
         Dim strData As String = ""
         Dim intWKCtr As Integer = 0
-        Dim intPTR As Integer = 0
 
         Try
             For intCount = 1 To 50

@@ -18,10 +18,6 @@ Module basORCA_API7_Get_Byoto
         Dim strText As String = ""
         Dim strStatus As String = ""
         Dim intKey As Integer = 0
-        Dim intChar As Integer = 0
-        Dim intCtr As Integer = 0
-        Dim strKey As String = ""
-        Dim strKey2 As String = ""
         Dim HttpWRes As HttpWebResponse = Nothing
         Dim strURL As String = ""
         Cursor.Current = Cursors.WaitCursor
@@ -85,12 +81,7 @@ Module basORCA_API7_Get_Byoto
         Dim strRet As String = ""
         Dim strText As String = ""
         Dim strStatus As String = ""
-        Dim strCode As String = ""
         Dim intKey As Integer = 0
-        Dim intChar As Integer = 0
-        Dim intCtr As Integer = 0
-        Dim strKey As String = ""
-        Dim strKey2 As String = ""
         Cursor.Current = Cursors.WaitCursor
         ServicePointManager.SecurityProtocol = (SecurityProtocolType.Tls11 Or SecurityProtocolType.Tls12)
 
@@ -127,7 +118,6 @@ Module basORCA_API7_Get_Byoto
         Catch ex As WebException
             If ex.Status = WebExceptionStatus.ProtocolError Then
                 Dim response As HttpWebResponse = DirectCast(ex.Response, HttpWebResponse)
-                Dim statusCode As Integer = response.StatusCode
                 response.Close()
             Else
                 Console.WriteLine(ex.Message)
@@ -191,8 +181,6 @@ Module basORCA_API7_Get_Byoto
         Dim lngEndPtr As Integer = 0
         Dim lngLen As Integer = 0
         Dim strData As String = ""
-        Dim strWork As String = ""
-        Dim intWKCtr As Integer = 0
         Dim intPTR As Integer = 0
 
         Try

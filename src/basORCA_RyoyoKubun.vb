@@ -30,28 +30,22 @@ Module basORCA_RyoyoKubun
     ''' written before a failure stay in place until the next call.
     ''' </summary>
     Public Function Bunseki_Iryokubun(ByVal strWData As String) As Integer
-        Dim i As Integer = 0
         Dim intCount As Integer = 0
         Dim intSetFlag As Integer = 0
         Dim intDNumber As Integer = 0
         Dim strOldNo As String = ""
-        Dim intRegSuNo(10) As Integer
         Dim intVA As Integer = 0
         Dim intVI2 As Integer = 0
-        Dim intRcnt As Integer = 0
         Dim strRegSu() As String
-        Dim intDDPcnt As Integer = 0
 
         Try
             strOldNo = ""
-            intDDPcnt = 0
 
             ' Each call describes one patient's month, so the slots, counts and days start cleared.
             Array.Clear(intIryoKubun, 0, intIryoKubun.Length)
             Array.Clear(intIryoKubunLT, 0, intIryoKubunLT.Length)
             Array.Clear(intIryoData, 0, intIryoData.Length)
             strRegSu = strWData.Split(","c)
-            intRcnt = 0
             ' Fields 0 to 30 are days 1 to 31. Any fields after the 31st are ignored.
             For intVI As Integer = 0 To 30 Step 1
                 ' An empty field is a day without a code, so it is neither stored nor counted.
@@ -111,10 +105,6 @@ Module basORCA_RyoyoKubun
         Dim strBuf As New System.Text.StringBuilder
         Dim strIniFileName As String
         Dim strAppPath As String
-        Dim strSection As String = ""
-        Dim strKey As String = ""
-        Dim strDEF As String = ""
-        Dim strRET As String = ""
 
         ' Every read reuses this buffer with a 256-character limit, so a longer ini value is cut
         ' short.

@@ -2,9 +2,7 @@ Public Class frmIchiranPrint
     Private Sub frmIchiranPrint_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Dim intRtn As Integer = 0
-        Dim strPrintKini(10) As String
         Dim strCellName(20) As String
-        Dim i As Integer = 0
         Dim strSaveExcelFileName As String = Get_AppPath2() & "\患者別療養区分リスト.xlsx"
 
         Me.Icon = frmMain.Icon

@@ -7,11 +7,8 @@ Public Class frmMain
     End Sub
 
     Private Sub cmdOut_Click(sender As Object, e As EventArgs) Handles cmdOut.Click
-        Dim strBuff As String = ""
         Dim strFileName As String
         Dim intRtn As Integer
-
-        Dim i As Integer = 0
 
         Try
             If dgvData.Rows.Count = 0 Then
@@ -59,8 +56,6 @@ Public Class frmMain
     End Sub
 
     Private Sub cmdPrint_Click(sender As Object, e As EventArgs) Handles cmdPrint.Click
-        Dim intRtn As Integer = 0
-
         Try
             If dgvData.Rows.Count = 0 Then
                 Exit Sub
@@ -87,8 +82,6 @@ Public Class frmMain
     End Sub
 
     Private Sub cmdPrint2_Click(sender As Object, e As EventArgs) Handles cmdPrint2.Click
-        Dim intRtn As Integer = 0
-        Dim intType(30) As Integer
         Dim intPtNum As Integer
         Dim intPtIryokubun As Integer
 
@@ -147,7 +140,6 @@ Public Class frmMain
         Dim strSTBuff As String = ""
         Dim strSTDayBuff As String = ""
         Dim strByoto As String = ""
-        Dim intByotoType As Integer = 0
 
         Try
             dgvData.Rows.Clear()
@@ -185,7 +177,6 @@ Public Class frmMain
         Dim intRtn As Integer = 0
 
         Dim strBuff As String = ""
-        Dim strByoto As String = ""
 
         Try
 
@@ -343,11 +334,9 @@ Public Class frmMain
         Dim intCol As Integer
         Dim intRtn As Integer = 0
         Dim strReturnJsonSTR As String
-        Dim strGetBuff As String = ""
         Dim strStDate As String
 
         Dim intLT0 As Integer
-        Dim intLT1 As Integer
         Dim intKarteCnt As Integer
 
         Try
@@ -357,7 +346,6 @@ Public Class frmMain
 
             'ADL情報を取得する
             intLT0 = -1
-            intLT1 = 0
             For intRow = 1 To intNyuin_PTCount
 
 
@@ -389,7 +377,6 @@ Public Class frmMain
                             For intCol = 1 To 31
                                 .Rows(intLT0).Cells(4 + intCol).Value = intIryoData(intD, intCol).ToString("##")
                             Next
-                            intLT1 += 1
                         Next
                     End With
                 End If

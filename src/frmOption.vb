@@ -198,7 +198,6 @@ Public Class frmOption
     ''' </summary>
     Private Sub frmOption_Load(sender As Object, e As EventArgs) Handles Me.Load
         Dim lngRes As Integer = 0
-        Dim strSQL As String = ""
         '
         Me.Icon = frmMain.Icon
         'Comboboxにプリンタ一覧を設定する

@@ -3,10 +3,8 @@ Public Class frmPrintData
     Private Sub frmPrintData_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Dim j As Integer
         Dim lngTotalTensu As Integer
-        Dim lngIryokubunTensu As Integer
 
         Dim strExcelFile As String = basNetKyoutu7.Get_AppPath2 & "\療養区分別件数.xlsx"
-        Dim pSheetname As String = "療養区分別件数"
 
         Dim pCell1 As String
         Dim pCell2 As String

@@ -119,7 +119,7 @@ Module basORCA_API7
         intRtn = WritePrivateProfileString("Option", "API_USER", strORCA_USER, strIniFile)
         intRtn = WritePrivateProfileString("Option", "API_PASSWD", strORCA_PASSWD, strIniFile)
 
-        intRtn = WritePrivateProfileString("Option", "Interval", (intORCA_API_Interval).ToString.Trim, strIniFile)
+        intRtn = WritePrivateProfileString("Option", "Interval", intORCA_API_Interval.ToString.Trim, strIniFile)
         Put_Sys_ORCAAPI = 0
 
     End Function

@@ -106,8 +106,7 @@ Module basORCA_API7_Get_ADL
         Dim req As HttpWebRequest = DirectCast(WebRequest.Create(strURL), HttpWebRequest)
 
         req.Method = "POST"
-        Dim originalKey As X509Certificate2 = New X509Certificate2
-        originalKey = New X509Certificate2(ReadFileAsBytes(strP12FileName), strP12Password, X509KeyStorageFlags.PersistKeySet Or X509KeyStorageFlags.MachineKeySet)
+        Dim originalKey As X509Certificate2 = New X509Certificate2(ReadFileAsBytes(strP12FileName), strP12Password, X509KeyStorageFlags.PersistKeySet Or X509KeyStorageFlags.MachineKeySet)
         req.ClientCertificates.Add(originalKey)
 
         req.ContentType = strORCA_CONTENT_TYPE

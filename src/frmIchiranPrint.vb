@@ -18,8 +18,6 @@ Public Class frmIchiranPrint
             '表示
             ViewerControl1.Document = CellReport1.GetDocument("患者別療養区分リスト")
 
-            Exit Sub
-
         Catch ex As Exception
             MessageBox.Show(ex.Message, "エラー発生", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try

@@ -24,7 +24,7 @@ Public Class frmMain
             End If
 
             '保存ファイル設定
-            strFileName = Save_FileName("患者別療養区分一覧-" & ((Date.Now.ToString("yyyyMMdd-HHmmss"))) & ".csv", Get_AppPath2(), "CSVファイル(*.csv)|*.csv|すべてのファイル(*.*)|*.*", "保存するファイル名の指定")
+            strFileName = Save_FileName("患者別療養区分一覧-" & Date.Now.ToString("yyyyMMdd-HHmmss") & ".csv", Get_AppPath2(), "CSVファイル(*.csv)|*.csv|すべてのファイル(*.*)|*.*", "保存するファイル名の指定")
             If strFileName.Length = 0 Then
                 MessageBox.Show("保存するファイル名を指定して下さい。", "保存ファイル指定なし", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
@@ -65,7 +65,7 @@ Public Class frmMain
 
             '印刷情報入力
 
-            strExcelPrintData(1) = "AF1," & (Date.Today.ToString("yyyy/MM/dd"))
+            strExcelPrintData(1) = "AF1," & Date.Today.ToString("yyyy/MM/dd")
             strExcelPrintData(2) = "B2," & txtSMonth.Text
             strExcelPrintData(3) = "B1, "
             intExcelPrintdataCount = 3
@@ -147,7 +147,7 @@ Public Class frmMain
             '一覧取得文字列を設定する
             strSTBuff = strNyuuin_Get_Base3
 
-            strSTDayBuff = (txtSMonth.Text).Replace("/", "-") & "-01"
+            strSTDayBuff = txtSMonth.Text.Replace("/", "-") & "-01"
             strSTBuff = strSTBuff.Replace("GARROLIO_DATE", strSTDayBuff)
             strSTBuff = strSTBuff.Replace("GARROLIO_KACODE", "")
 
@@ -342,7 +342,7 @@ Public Class frmMain
         Try
 
             'ADL情報送信パラメータを初期化する
-            strStDate = (txtSMonth.Text).Replace("/", "-")
+            strStDate = txtSMonth.Text.Replace("/", "-")
 
             'ADL情報を取得する
             intLT0 = -1

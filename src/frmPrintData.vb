@@ -18,7 +18,6 @@ Public Class frmPrintData
         Me.Icon = frmMain.Icon
 
         Try
-            Me.Icon = frmMain.Icon
 
             'フォーム内のコントロールをクリア
             Me.ViewerControl1.Clear()
